@@ -76,6 +76,11 @@ Partial Public Class GlavanForma
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ' Mono has no Memory / Available Bytes counter; its own counter gives the same quantity.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            PerformanceCounterMemorija.CategoryName = "Mono Memory"
+            PerformanceCounterMemorija.CounterName = "Available Physical Memory"
+        End If
     End Sub
 
     'Form overrides dispose to clean up the component list.
