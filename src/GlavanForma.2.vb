@@ -343,10 +343,11 @@ Partial Public Class GlavanForma
     'Pronalazi grupu u ListView-u
     Private Sub PronadjiGrupu(ByVal LV As ListView, ByVal grupa As String)
         LV.EnsureVisible(0)
-        ' Scrolling to the top first and then to the row 15 past the group's first item leaves
-        ' that first item near the top of the view. A missing key or an empty group throws here.
+        ' Scrolling to the top first and then to the row 15 past the group's first item (or to the
+        ' last row, where fewer follow) leaves that first item near the top of the view. A missing
+        ' key or an empty group throws here.
         ' Keys are reused per instance, so only the first group with that key is reached.
-        LV.EnsureVisible(LV.Groups(grupa).Items(0).Index + 15)
+        LV.EnsureVisible(Math.Min(LV.Groups(grupa).Items(0).Index + 15, LV.Items.Count - 1))
     End Sub
 
     'Učitava procesor

@@ -74,7 +74,7 @@ Partial Public Class GlavanForma
 
             For Each Memorija In MemorijskiModul.GetInstances
                 'memorijski modul predstavlja grupu 
-                Grupa = ListViewHW.Groups.Add("PhysicalMemory", "Memorija: " & Memorija("BankLabel").ToString)
+                Grupa = ListViewHW.Groups.Add("PhysicalMemory", "Memorija: " & Convert.ToString(Memorija("BankLabel")))
                 For Each Osobina In Memorija.Properties
                     Try
                         If (Osobina.Value IsNot Nothing) Then

@@ -46,6 +46,9 @@ Name=C:
 Size=1024
 FreeSpace=512
 [Win32_PhysicalMemory]
+BankLabel=
+Capacity=4294967296
+[Win32_PhysicalMemory]
 BankLabel=BANK 0
 Capacity=8589934592
 [Win32_Printer]

@@ -33,7 +33,7 @@ Public Class PosloviTests
     <Fact>
     Public Sub Job03_HardwareListHasAGroupPerDeviceAndARowPerProperty()
         Using Forma As GlavanForma = PrikaziFormu()
-            Assert.Equal(11, Forma.ListViewHW.Groups.Count)
+            Assert.Equal(12, Forma.ListViewHW.Groups.Count)
             Assert.Equal("Procesor: Test CPU", Forma.ListViewHW.Groups(0).Header)
             Assert.Equal("1800", Redak(Forma.ListViewHW, "Procesor: Test CPU", "Max Clock Speed").SubItems(1).Text)
         End Using
@@ -56,6 +56,8 @@ Public Class PosloviTests
                          Forma.ListViewOS.Groups.Cast(Of ListViewGroup).Select(Function(g) g.Header).ToArray())
             Forma.ClientSize = New Size(600, 200)
             Pozovi(Forma, "LinkLabelOS_LinkClicked")
+            Assert.True(Forma.ListViewOS.TopItem.Index > 0)
+            Pozovi(Forma, "LinkLabelDravjeri_LinkClicked")
             Assert.True(Forma.ListViewOS.TopItem.Index > 0)
         End Using
     End Sub

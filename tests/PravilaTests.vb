@@ -27,6 +27,7 @@ Public Class PravilaTests
             Assert.Equal(7, Forma.ListViewHW.Groups(0).Items.Count)
             Assert.Equal(String.Format("{0} GB", 238.47), Redak(Forma.ListViewHW, "Fizički Disk: Test SSD", "Size").SubItems(1).Text)
             Assert.Equal("512 B", Redak(Forma.ListViewHW, "Logički disk: C:", "Free Space").SubItems(1).Text)
+            Assert.Equal("4 GB", Redak(Forma.ListViewHW, "Memorija: ", "Capacity").SubItems(1).Text)
             Assert.Equal("8 GB", Redak(Forma.ListViewHW, "Memorija: BANK 0", "Capacity").SubItems(1).Text)
             Assert.Equal("OK", Redak(Forma.ListViewHW, "Plug and Play uređaj", "Status").SubItems(1).Text)
         End Using
