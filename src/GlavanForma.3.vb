@@ -330,6 +330,7 @@ Partial Public Class GlavanForma
                     LogGresaka.LogirajGresku(ex)
                 End Try
             Next
+            kljuc.Close()
         Catch ex As Exception
             LogGresaka.LogirajGresku(ex)
         End Try
@@ -396,6 +397,7 @@ Partial Public Class GlavanForma
                 Me.ListViewProcesi.Items.Add(stavka)
             Catch
             End Try
+            proc.Dispose()
         Next
     End Sub
 #End Region
