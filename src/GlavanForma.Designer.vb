@@ -32,10 +32,10 @@ Partial Class GlavanForma
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents LinkLabelOS As System.Windows.Forms.LinkLabel
-    Friend WithEvents LinkLabelNadogranje As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelNadogradnje As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabelEnvironment As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabelVremenska As System.Windows.Forms.LinkLabel
-    Friend WithEvents LinkLabelDravjeri As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelDrajveri As System.Windows.Forms.LinkLabel
     Friend WithEvents TabPageinstaliraniProgrami As System.Windows.Forms.TabPage
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Private WithEvents ListViewProgrami As System.Windows.Forms.ListView
@@ -100,7 +100,7 @@ Partial Class GlavanForma
         Me.GroupBox1 = New System.Windows.Forms.GroupBox() With {.Text = "Računar", .Dock = DockStyle.Top, .Height = 110}
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel() With {.Dock = DockStyle.Fill, .ColumnCount = 2}
         Me.Label11 = New System.Windows.Forms.Label()
-        Me.lblUserUame = New System.Windows.Forms.Label()
+        Me.lblUserName = New System.Windows.Forms.Label()
         Me.Label13 = New System.Windows.Forms.Label()
         Me.lblComputerName = New System.Windows.Forms.Label()
         Me.Label16 = New System.Windows.Forms.Label()
@@ -109,7 +109,7 @@ Partial Class GlavanForma
         Me.lblModel = New System.Windows.Forms.Label()
         Me.Label21 = New System.Windows.Forms.Label()
         Me.lblSysType = New System.Windows.Forms.Label()
-        DodajRed(Me.TableLayoutPanel2, Me.Label11, "Korisničko ime:", Me.lblUserUame)
+        DodajRed(Me.TableLayoutPanel2, Me.Label11, "Korisničko ime:", Me.lblUserName)
         DodajRed(Me.TableLayoutPanel2, Me.Label13, "Naziv računara:", Me.lblComputerName)
         DodajRed(Me.TableLayoutPanel2, Me.Label16, "Proizvođač:", Me.lblManufacturer)
         DodajRed(Me.TableLayoutPanel2, Me.Label20, "Model:", Me.lblModel)
@@ -198,11 +198,11 @@ Partial Class GlavanForma
         Me.Panel2 = New System.Windows.Forms.Panel() With {.Dock = DockStyle.Top, .Height = 30}
         Me.FlowLayoutPanel2 = New System.Windows.Forms.FlowLayoutPanel() With {.Dock = DockStyle.Fill}
         Me.LinkLabelOS = New System.Windows.Forms.LinkLabel() With {.Text = "Operativni sistem", .AutoSize = True}
-        Me.LinkLabelNadogranje = New System.Windows.Forms.LinkLabel() With {.Text = "Nadogradnje", .AutoSize = True}
+        Me.LinkLabelNadogradnje = New System.Windows.Forms.LinkLabel() With {.Text = "Nadogradnje", .AutoSize = True}
         Me.LinkLabelEnvironment = New System.Windows.Forms.LinkLabel() With {.Text = "Environment", .AutoSize = True}
         Me.LinkLabelVremenska = New System.Windows.Forms.LinkLabel() With {.Text = "Vremenska zona", .AutoSize = True}
-        Me.LinkLabelDravjeri = New System.Windows.Forms.LinkLabel() With {.Text = "Drajveri", .AutoSize = True}
-        Me.FlowLayoutPanel2.Controls.AddRange(New Control() {Me.LinkLabelOS, Me.LinkLabelNadogranje, Me.LinkLabelEnvironment, Me.LinkLabelVremenska, Me.LinkLabelDravjeri})
+        Me.LinkLabelDrajveri = New System.Windows.Forms.LinkLabel() With {.Text = "Drajveri", .AutoSize = True}
+        Me.FlowLayoutPanel2.Controls.AddRange(New Control() {Me.LinkLabelOS, Me.LinkLabelNadogradnje, Me.LinkLabelEnvironment, Me.LinkLabelVremenska, Me.LinkLabelDrajveri})
         Me.Panel2.Controls.Add(Me.FlowLayoutPanel2)
         Me.TabPageOS.Controls.AddRange(New Control() {Me.ListViewOS, Me.Panel2})
         Me.TabPageinstaliraniProgrami = New System.Windows.Forms.TabPage("Instalirani programi")

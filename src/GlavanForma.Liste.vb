@@ -250,7 +250,7 @@ Partial Public Class GlavanForma
         PronadjiGrupu(ListViewOS, "OperatingSystem")
     End Sub
 
-    Private Sub LinkLabelNadogranje_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelNadogranje.LinkClicked
+    Private Sub LinkLabelNadogradnje_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelNadogradnje.LinkClicked
         PronadjiGrupu(ListViewOS, "QuickFix")
     End Sub
 
@@ -262,7 +262,7 @@ Partial Public Class GlavanForma
         PronadjiGrupu(ListViewOS, "TimeZone")
     End Sub
 
-    Private Sub LinkLabelDravjeri_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelDravjeri.LinkClicked
+    Private Sub LinkLabelDrajveri_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelDrajveri.LinkClicked
         PronadjiGrupu(ListViewOS, "SystemDriver")
     End Sub
 

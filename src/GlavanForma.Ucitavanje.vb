@@ -149,7 +149,7 @@ Partial Public Class GlavanForma
                 SW.WriteLine("##########################################################################################")
 
                 SW.WriteLine("Računar")
-                SW.WriteLine(String.Format("Korisničko ime:     {0}", lblUserUame.Text))
+                SW.WriteLine(String.Format("Korisničko ime:     {0}", lblUserName.Text))
                 SW.WriteLine(String.Format("Naziv računara:     {0}", lblComputerName.Text))
                 SW.WriteLine(String.Format("Proizvođač:         {0}", lblManufacturer.Text))
                 SW.WriteLine(String.Format("Model:              {0}", lblModel.Text))
@@ -234,7 +234,7 @@ Partial Public Class GlavanForma
     Private Sub UcitajPCInfoPodatke()
         Try
             'Podaci o korisniku i PC-u
-            lblUserUame.Text = SystemInformation.UserName
+            lblUserName.Text = SystemInformation.UserName
             lblComputerName.Text = SystemInformation.ComputerName
 
             'Podaci o OS-u

@@ -45,7 +45,7 @@ Partial Public Class GlavanForma
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents lblUserUame As System.Windows.Forms.Label
+    Friend WithEvents lblUserName As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents lblComputerName As System.Windows.Forms.Label
     Friend WithEvents Label16 As System.Windows.Forms.Label

@@ -20,7 +20,7 @@ Public Class PosloviTests
     <Fact>
     Public Sub Job02_SummaryShowsComputerOsAndProcessor()
         Using Forma As GlavanForma = PrikaziFormu()
-            Assert.Equal(SystemInformation.UserName, Forma.lblUserUame.Text)
+            Assert.Equal(SystemInformation.UserName, Forma.lblUserName.Text)
             Assert.Equal("Test Maker", Forma.lblManufacturer.Text)
             Assert.Equal("x64-based PC", Forma.lblSysType.Text)
             Assert.Equal("10.0.19045 (Build 19045)", Forma.lblOSVersion.Text)
@@ -57,7 +57,7 @@ Public Class PosloviTests
             Forma.ClientSize = New Size(600, 200)
             Pozovi(Forma, "LinkLabelOS_LinkClicked")
             Assert.True(Forma.ListViewOS.TopItem.Index > 0)
-            Pozovi(Forma, "LinkLabelDravjeri_LinkClicked")
+            Pozovi(Forma, "LinkLabelDrajveri_LinkClicked")
             Assert.True(Forma.ListViewOS.TopItem.Index > 0)
         End Using
     End Sub
