@@ -341,19 +341,19 @@ Partial Public Class GlavanForma
     ''' Each tick updates both labels and appends one point to each chart series.
     ''' </summary>
     Private Sub TimerSenzori_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerSenzori.Tick
-        Dim procenatMemZauzeca As Single
+        Dim slobodnaMemorija As Single
         ' A rate counter's first NextValue call returns 0, so the first processor point is always
         ' 0.
         Dim procenatProcZauzeca As Single = PerformanceCounterProcesor.NextValue()
-        procenatMemZauzeca = PerformanceCounterMemorija.NextValue()
+        slobodnaMemorija = PerformanceCounterMemorija.NextValue()
         lblProcesor.Text = Math.Round(procenatProcZauzeca, 2).ToString() & "%"
-        lblMemorija.Text = PomocneFunkcije.KonvertujBajtove(procenatMemZauzeca)
+        lblMemorija.Text = PomocneFunkcije.KonvertujBajtove(slobodnaMemorija)
         DiagramZauzeca.Series(0).Points.AddY(procenatProcZauzeca)
         ' The plotted value is the share of TotalPhysicalMemory not covered by the counter
         ' reading, treated as bytes. For example, 8 GiB total and a reading of 2 GiB gives (8 - 2)
         ' / 8 * 100 = 75. TotalPhysicalMemory must be set before the timer ticks, because at 0 the
         ' point is not a finite number.
-        DiagramZauzeca.Series(1).Points.AddY((CSng(TotalPhysicalMemory) - procenatMemZauzeca) / CSng(TotalPhysicalMemory) * 100.0F)
+        DiagramZauzeca.Series(1).Points.AddY((CSng(TotalPhysicalMemory) - slobodnaMemorija) / CSng(TotalPhysicalMemory) * 100.0F)
         ' Both series get one point per tick, so trimming both at 41 keeps them aligned and holds
         ' the chart at a 40-tick window.
         If (DiagramZauzeca.Series(0).Points.Count > 40) Then

@@ -258,35 +258,35 @@ Partial Public Class GlavanForma
             Next
 
             'SVI Podaci o CPU-u
-            Dim objClass1 As New ManagementClass("Win32_Processor")
-            Dim obj1 As ManagementObject
+            Dim objClassProcesor As New ManagementClass("Win32_Processor")
+            Dim objProcesor As ManagementObject
             ' With more than one processor instance, the labels end up showing the last one read.
-            For Each obj1 In objClass1.GetInstances()
+            For Each objProcesor In objClassProcesor.GetInstances()
                 Try
-                    lblCPUVendor.Text = obj1.Item("Manufacturer").ToString()
-                    lblCPUName.Text = obj1.Item("Name").ToString()
-                    lblCPUIdent.Text = obj1.Item("Caption").ToString()
-                    lblCPUSocket.Text = obj1.Item("SocketDesignation").ToString()
-                    lblCPUCores.Text = obj1.Item("NumberOfCores").ToString()
+                    lblCPUVendor.Text = objProcesor.Item("Manufacturer").ToString()
+                    lblCPUName.Text = objProcesor.Item("Name").ToString()
+                    lblCPUIdent.Text = objProcesor.Item("Caption").ToString()
+                    lblCPUSocket.Text = objProcesor.Item("SocketDesignation").ToString()
+                    lblCPUCores.Text = objProcesor.Item("NumberOfCores").ToString()
                     ' These clock values are in MHz and are shown without a unit.
-                    lblCPUMaxSpeed.Text = obj1.Item("MaxClockSpeed").ToString()
-                    lblCPUCurrentSpeed.Text = obj1.Item("CurrentClockSpeed").ToString()
+                    lblCPUMaxSpeed.Text = objProcesor.Item("MaxClockSpeed").ToString()
+                    lblCPUCurrentSpeed.Text = objProcesor.Item("CurrentClockSpeed").ToString()
                 Catch ex As Exception
                     LogGresaka.LogirajGresku(ex)
                 End Try
             Next
 
             'Podaci o sistemu
-            Dim objClass2 As New ManagementClass("Win32_ComputerSystem")
-            Dim obj2 As ManagementObject
-            For Each obj2 In objClass2.GetInstances()
+            Dim objClassSistem As New ManagementClass("Win32_ComputerSystem")
+            Dim objSistem As ManagementObject
+            For Each objSistem In objClassSistem.GetInstances()
                 Try
                     ' This overwrites the manufacturer taken from Win32_OperatingSystem, so the
                     ' computer system's value wins. If this class fails, the operating system's
                     ' value stays.
-                    lblManufacturer.Text = obj2.Item("Manufacturer").ToString()
-                    lblSysType.Text = obj2.Item("systemtype").ToString()
-                    lblModel.Text = obj2.Item("model").ToString()
+                    lblManufacturer.Text = objSistem.Item("Manufacturer").ToString()
+                    lblSysType.Text = objSistem.Item("systemtype").ToString()
+                    lblModel.Text = objSistem.Item("model").ToString()
                 Catch ex As Exception
                     LogGresaka.LogirajGresku(ex)
                 End Try
@@ -304,17 +304,17 @@ Partial Public Class GlavanForma
         Dim obj As ManagementObject
         For Each obj In objClass.GetInstances()
             'Dodaj grupu i njen opis
-            Dim listViewGrupaMemorije As System.Windows.Forms.ListViewGroup
+            Dim listViewGrupa As System.Windows.Forms.ListViewGroup
             Try
                 ' Every instance adds its own group under the same key, so several disks or
                 ' processors give several groups sharing one key. A null or missing naming
                 ' property makes ToString throw, and the catch below falls back to the plain
                 ' header.
-                listViewGrupaMemorije = ListV.Groups.Add(KljucGrupe, OpisGrupe & ": " & obj.Item(NazivOsobineZaOpisGrupe).ToString)
+                listViewGrupa = ListV.Groups.Add(KljucGrupe, OpisGrupe & ": " & obj.Item(NazivOsobineZaOpisGrupe).ToString)
             Catch ex As Exception
                 'Ako postoji greška prilikom čitanja imena koje treba da da opis naslovnoj grupi
                 'Napravi Grupu sa opštim nazivom
-                listViewGrupaMemorije = ListV.Groups.Add(KljucGrupe, OpisGrupe)
+                listViewGrupa = ListV.Groups.Add(KljucGrupe, OpisGrupe)
             End Try
 
             'Idi kroz osobine i napuni vrijednosti
@@ -330,7 +330,7 @@ Partial Public Class GlavanForma
                         Dim objListItem As ListViewItem = ListV.Items.Add(PomocneFunkcije.PodijeliTekst(o.Name.ToString))
                         objListItem.SubItems.Add(PomocneFunkcije.ProcitajVrijednost(o))
 
-                        objListItem.Group = listViewGrupaMemorije
+                        objListItem.Group = listViewGrupa
                         objListItem.ImageIndex = IndeksIkone
                     End If
                 Catch ex As Exception
@@ -377,10 +377,10 @@ Partial Public Class GlavanForma
             Dim obj As ManagementObject
             For Each obj In objClass.GetInstances()
                 'Dodaj grupu i njen opis
-                Dim listViewGrupaFizickeMemorije As System.Windows.Forms.ListViewGroup
+                Dim listViewGrupaDiska As System.Windows.Forms.ListViewGroup
                 ' There is no fallback header here. A disk whose Model cannot be read jumps to the
                 ' outer handler and ends the loop, so the disks after it are not listed.
-                listViewGrupaFizickeMemorije = ListViewHW.Groups.Add("DiskDrive", "Fizički Disk: " & obj.Item("Model").ToString)
+                listViewGrupaDiska = ListViewHW.Groups.Add("DiskDrive", "Fizički Disk: " & obj.Item("Model").ToString)
 
                 'Idi kroz osobine i napuni vrijednosti
                 Dim o As System.Management.PropertyData
@@ -395,7 +395,7 @@ Partial Public Class GlavanForma
                             Else
                                 objListItem.SubItems.Add(PomocneFunkcije.ProcitajVrijednost(o))
                             End If
-                            objListItem.Group = listViewGrupaFizickeMemorije
+                            objListItem.Group = listViewGrupaDiska
                             objListItem.ImageIndex = 2
                         End If
                     Catch ex As Exception
