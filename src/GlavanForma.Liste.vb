@@ -32,7 +32,7 @@ Partial Public Class GlavanForma
                     Try
                         ' Null properties are skipped so no empty rows are added.
                         If (Osobina.Value IsNot Nothing) Then
-                            StavkaListView = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(Osobina.Name.ToString))
+                            StavkaListView = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(Osobina.Name))
 
                             'Konvertovanje kapaciteta
                             If Osobina.Name = "Size" Or Osobina.Name = "FreeSpace" Then
@@ -78,7 +78,7 @@ Partial Public Class GlavanForma
                 For Each Osobina In Memorija.Properties
                     Try
                         If (Osobina.Value IsNot Nothing) Then
-                            StavkaListView = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(Osobina.Name.ToString))
+                            StavkaListView = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(Osobina.Name))
 
                             'Konvertovanje kapaciteta
                             If Osobina.Name = "Capacity" Then
@@ -353,7 +353,7 @@ Partial Public Class GlavanForma
         ' reading, treated as bytes. For example, 8 GiB total and a reading of 2 GiB gives (8 - 2)
         ' / 8 * 100 = 75. TotalPhysicalMemory must be set before the timer ticks, because at 0 the
         ' point is not a finite number.
-        DiagramZauzeca.Series(1).Points.AddY((CSng(TotalPhysicalMemory) - slobodnaMemorija) / CSng(TotalPhysicalMemory) * 100.0F)
+        DiagramZauzeca.Series(1).Points.AddY((TotalPhysicalMemory - slobodnaMemorija) / TotalPhysicalMemory * 100.0F)
         ' Both series get one point per tick, so trimming both at 41 keeps them aligned and holds
         ' the chart at a 40-tick window.
         If (DiagramZauzeca.Series(0).Points.Count > 40) Then

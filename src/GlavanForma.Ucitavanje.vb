@@ -98,7 +98,7 @@ Partial Public Class GlavanForma
         DiagramZauzeca.Palette = ChartColorPalette.Bright
 
         'Procesorska vremena
-        Dim prLOD As Series = DiagramZauzeca.Series.Add("Procesor %")
+        DiagramZauzeca.Series.Add("Procesor %")
         DiagramZauzeca.Series(0).ChartType = SeriesChartType.Spline
         DiagramZauzeca.Series(0).YAxisType = AxisType.Primary
         DiagramZauzeca.Series(0).YValueType = ChartValueType.Int32
@@ -116,7 +116,7 @@ Partial Public Class GlavanForma
         DiagramZauzeca.ChartAreas(0).AxisY.IntervalAutoMode = IntervalAutoMode.VariableCount
 
         'Memorijska vremena
-        Dim memLODs As Series = DiagramZauzeca.Series.Add("Memorija %")
+        DiagramZauzeca.Series.Add("Memorija %")
         DiagramZauzeca.Series(1).ChartType = SeriesChartType.Spline
         DiagramZauzeca.Series(1).YAxisType = AxisType.Primary
         DiagramZauzeca.Series(1).YValueType = ChartValueType.Int32
@@ -327,7 +327,7 @@ Partial Public Class GlavanForma
                         ' The row is added before its value is read. If reading the value throws,
                         ' the row stays in the list with only its name and without a group or
                         ' icon.
-                        Dim objListItem As ListViewItem = ListV.Items.Add(PomocneFunkcije.PodijeliTekst(o.Name.ToString))
+                        Dim objListItem As ListViewItem = ListV.Items.Add(PomocneFunkcije.PodijeliTekst(o.Name))
                         objListItem.SubItems.Add(PomocneFunkcije.ProcitajVrijednost(o))
 
                         objListItem.Group = listViewGrupa
@@ -387,7 +387,7 @@ Partial Public Class GlavanForma
                 For Each o In obj.Properties
                     Try
                         If Not o.Value Is Nothing Then
-                            Dim objListItem As ListViewItem = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(o.Name.ToString))
+                            Dim objListItem As ListViewItem = ListViewHW.Items.Add(PomocneFunkcije.PodijeliTekst(o.Name))
                             If o.Name = "Size" Then
                                 ' Size is handed to KonvertujBajtove as a Double instead of going
                                 ' through the generic reader used for the other properties.
