@@ -7,7 +7,7 @@ Imports System.Reflection
 Public Class PosloviTests
 
     <Fact>
-    Public Sub Job01_StartOpensTheWindowLoadsItAndReportsNoErrors()
+    Public Sub StartOpensTheWindowLoadsItAndReportsNoErrors()
         Dim Aplikacija As New PCInfo.My.MyApplication()
         GetType(PCInfo.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Aplikacija, Nothing)
         Dim GlavnaForma As Object = GetType(PCInfo.My.MyApplication).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Aplikacija)
@@ -18,7 +18,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job02_SummaryShowsComputerOsAndProcessor()
+    Public Sub SummaryShowsComputerOsAndProcessor()
         Using Forma As GlavanForma = PrikaziFormu()
             Assert.Equal(SystemInformation.UserName, Forma.lblUserName.Text)
             Assert.Equal("Test Maker", Forma.lblManufacturer.Text)
@@ -31,7 +31,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job03_HardwareListHasAGroupPerDeviceAndARowPerProperty()
+    Public Sub HardwareListHasAGroupPerDeviceAndARowPerProperty()
         Using Forma As GlavanForma = PrikaziFormu()
             Assert.Equal(12, Forma.ListViewHW.Groups.Count)
             Assert.Equal("Procesor: Test CPU", Forma.ListViewHW.Groups(0).Header)
@@ -40,7 +40,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job04_HardwareLinkScrollsTheListToItsGroup()
+    Public Sub HardwareLinkScrollsTheListToItsGroup()
         Using Forma As GlavanForma = PrikaziFormu()
             Forma.ClientSize = New Size(600, 200)
             Assert.Equal(0, Forma.ListViewHW.TopItem.Index)
@@ -50,7 +50,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job05_OsListHasItsGroupsAndLinks()
+    Public Sub OsListHasItsGroupsAndLinks()
         Using Forma As GlavanForma = PrikaziFormu()
             Assert.Equal({"Operativni sistem: Test OS", "Nadogradnja OS: KB5031356", "Environment varijabla: TEMP", "Vremenska zona: Sarajevo", "Drajver: ACPI"},
                          Forma.ListViewOS.Groups.Cast(Of ListViewGroup).Select(Function(g) g.Header).ToArray())
@@ -63,7 +63,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job06_InstalledProgramsComeFromTheUninstallKey()
+    Public Sub InstalledProgramsComeFromTheUninstallKey()
         Using Forma As GlavanForma = PrikaziFormu()
             Dim Programi As ListView = PrivatnaLista(Forma, "ListViewProgrami")
             Assert.Equal(1, Programi.Items.Count)
@@ -72,7 +72,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job07_AutoRunProgramsComeFromTheRunKey()
+    Public Sub AutoRunProgramsComeFromTheRunKey()
         Using Forma As GlavanForma = PrikaziFormu()
             Assert.Equal(1, Forma.ListViewAutoRun.Items.Count)
             Assert.Equal("Updater", Forma.ListViewAutoRun.Items(0).Text)
@@ -81,7 +81,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job08_RunningProcessesAreListed()
+    Public Sub RunningProcessesAreListed()
         Using Forma As GlavanForma = PrikaziFormu()
             Dim Ovaj As Process = Process.GetCurrentProcess()
             Dim Red As ListViewItem = PrivatnaLista(Forma, "ListViewProcesi").Items.Cast(Of ListViewItem).Single(Function(s) s.SubItems(1).Text = Ovaj.Id.ToString)
@@ -91,14 +91,14 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job09_ServicesAreListed()
+    Public Sub ServicesAreListed()
         Using Forma As GlavanForma = PrikaziFormu()
             Assert.Equal("Running", Redak(Forma.ListViewServisi, "Servis: Spooler", "State").SubItems(1).Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub Job10_EachTickShowsAndPlotsTheLoad()
+    Public Sub EachTickShowsAndPlotsTheLoad()
         Using Forma As GlavanForma = PrikaziFormu()
             Pozovi(Forma, "TimerSenzori_Tick")
             Assert.EndsWith("%", Forma.lblProcesor.Text)
@@ -109,7 +109,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job11_ExportWritesEachGroupAndItsRows()
+    Public Sub ExportWritesEachGroupAndItsRows()
         Using Forma As GlavanForma = PrikaziFormu()
             Dim Tekst As String = PomocneFunkcije.IzveziListViewUTekst(Forma.ListViewOS)
             Assert.StartsWith("Operativni sistem: Test OS" & Environment.NewLine & "Name" & vbTab & "Test OS" & Environment.NewLine, Tekst)
@@ -119,7 +119,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job12_ErrorsAreCountedListedAndWrittenToTheLogFile()
+    Public Sub ErrorsAreCountedListedAndWrittenToTheLogFile()
         Dim LogFajl As String = Path.Combine(Path.GetTempPath(), "PCInfo.log")
         File.Delete(LogFajl)
         Environment.SetEnvironmentVariable("WMI_REPOSITORY", NapisiRepozitorij("bez-uredjaja.txt", Repozitorij.Replace("SystemDevice=\Device\HarddiskVolume4" & vbLf, "")))
@@ -138,7 +138,7 @@ Public Class PosloviTests
     End Sub
 
     <Fact>
-    Public Sub Job13_AboutBoxShowsTitleAndVersion()
+    Public Sub AboutBoxShowsTitleAndVersion()
         Using Forma As GlavanForma = PrikaziFormu()
             Dim Oprogramu As AboutBox = ZatvoriDijalog(Of AboutBox)(Forma.ToolStripButtonAbout)
             Assert.Equal("PCInfo" & Environment.NewLine & "Verzija 1.0.0.0", Oprogramu.LabelNaslov.Text)
